@@ -14,8 +14,7 @@ Public Class StarForm
     Private Sub StarForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' The count includes this process, so above one means another copy is running.
-        Dim i As Integer = Process.GetProcessesByName(Process.GetCurrentProcess().ProcessName).Length
-        If i > 1 Then
+        If Process.GetProcessesByName(Process.GetCurrentProcess().ProcessName).Length > 1 Then
             End
         End If
 
